@@ -4,6 +4,15 @@ Imports TCSecurity
 Module modGlobal
     Public data As New TCData.TCDataHelper 'Create our DataHelper object
 
+    'Connect, then log in as an administrator, then open the main window
+    <STAThread()> _
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        If New frmDataConnect().ShowDialog() <> DialogResult.OK Then Exit Sub
+        If New frmLogin().ShowDialog() <> DialogResult.OK Then Exit Sub
+        Application.Run(New frmMain)
+    End Sub
+
     'Ask the user to verify
     Public Function ServiceCodeVerified() As Boolean
         Dim Message As String = "The following action requires authorization " & _
