@@ -46,7 +46,7 @@ Namespace Global.TCData
         End Property
 
         Public Function GetConnectionString() As String
-            Dim csb As DbConnectionStringBuilder = Factory.CreateConnectionStringBuilder()
+            Dim csb As New DbConnectionStringBuilder
             With LoginInfo
                 Select Case .DatabaseType
                     Case eDataBaseType.Oracle

@@ -51,7 +51,27 @@ Friend Module Harness
         Next
     End Sub
 
-    ''' <summary>Shows the form and fills its connection fields for the MySQL option.</summary>
+    ''' <summary>Runs the program's Main, handing each of its windows to Shown once it opens.</summary>
+    Public Function RunProgram(ByVal Shown As Action(Of Form)) As List(Of String)
+        Dim names As New List(Of String)
+        OnUi(Sub()
+                 Using driver As New Windows.Forms.Timer With {.Interval = 200}
+                     AddHandler driver.Tick, Sub()
+                                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                     If f.GetType.Assembly Is GetType(frmMain).Assembly AndAlso Not names.Contains(f.Name) Then
+                                                         names.Add(f.Name)
+                                                         Shown(f)
+                                                     End If
+                                                 Next
+                                             End Sub
+                     driver.Start()
+                     modGlobal.Main()
+                 End Using
+             End Sub)
+        Return names
+    End Function
+
+    ''' <summary>Fills the connection window for the test database and the MySQL option.</summary>
     Public Sub FillConnection(ByVal f As frmDataConnect, ByVal Password As String)
         f.txtServer.Text = Server
         f.txtDBName.Text = Database

@@ -43,29 +43,18 @@ Public Class JobTests
     ''' <summary>The start as a user runs it: connect, log in as an administrator, main window, Close.</summary>
     <Fact> Public Sub StartConnectsLogsInAndOpensTheMainWindow()
         ResetData()
-        Dim seen As New List(Of String)
-        OnUi(Sub()
-                 Using driver As New Windows.Forms.Timer With {.Interval = 200}
-                     AddHandler driver.Tick, Sub()
-                                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                                     If seen.Contains(f.Name) Then Continue For
-                                                     seen.Add(f.Name)
-                                                     If TypeOf f Is frmDataConnect Then
-                                                         FillConnection(f, DbPassword)
-                                                         CType(f, frmDataConnect).btnConnect.PerformClick()
-                                                     ElseIf TypeOf f Is frmLogin Then
-                                                         CType(f, frmLogin).txtUserName.Text = "admin"
-                                                         CType(f, frmLogin).txtPassword.Text = "secret"
-                                                         CType(f, frmLogin).btnOK.PerformClick()
-                                                     ElseIf TypeOf f Is frmMain Then
-                                                         CType(f, frmMain).btnClose.PerformClick()
-                                                     End If
-                                                 Next
-                                             End Sub
-                     driver.Start()
-                     modGlobal.Main()
-                 End Using
-             End Sub)
+        Dim seen As List(Of String) = RunProgram(Sub(f)
+            If TypeOf f Is frmDataConnect Then
+                FillConnection(f, DbPassword)
+                CType(f, frmDataConnect).btnConnect.PerformClick()
+            ElseIf TypeOf f Is frmLogin Then
+                CType(f, frmLogin).txtUserName.Text = "admin"
+                CType(f, frmLogin).txtPassword.Text = "secret"
+                CType(f, frmLogin).btnOK.PerformClick()
+            ElseIf TypeOf f Is frmMain Then
+                CType(f, frmMain).btnClose.PerformClick()
+            End If
+        End Sub)
         Assert.Equal({"frmDataConnect", "frmLogin", "frmMain"}, seen)
         Assert.Empty(Messages)
     End Sub
@@ -89,29 +78,17 @@ Public Class JobTests
 
     ''' <summary>Close on the connection window and Cancel on the login each end the program.</summary>
     <Fact> Public Sub CloseAndCancelEndTheProgram()
-        ResetData()
         For Each onLogin As Boolean In {False, True}
-            Dim shown As New List(Of String)
-            OnUi(Sub()
-                     Using driver As New Windows.Forms.Timer With {.Interval = 200}
-                         AddHandler driver.Tick, Sub()
-                                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                                         If shown.Contains(f.Name) Then Continue For
-                                                         shown.Add(f.Name)
-                                                         If TypeOf f Is frmDataConnect AndAlso onLogin Then
-                                                             FillConnection(f, DbPassword)
-                                                             CType(f, frmDataConnect).btnConnect.PerformClick()
-                                                         ElseIf TypeOf f Is frmDataConnect Then
-                                                             CType(f, frmDataConnect).btnClose.PerformClick()
-                                                         ElseIf TypeOf f Is frmLogin Then
-                                                             CType(f, frmLogin).btnCancel.PerformClick()
-                                                         End If
-                                                     Next
-                                                 End Sub
-                         driver.Start()
-                         modGlobal.Main()
-                     End Using
-                 End Sub)
+            Dim shown As List(Of String) = RunProgram(Sub(f)
+                If TypeOf f Is frmDataConnect AndAlso onLogin Then
+                    FillConnection(f, DbPassword)
+                    CType(f, frmDataConnect).btnConnect.PerformClick()
+                ElseIf TypeOf f Is frmDataConnect Then
+                    CType(f, frmDataConnect).btnClose.PerformClick()
+                ElseIf TypeOf f Is frmLogin Then
+                    CType(f, frmLogin).btnCancel.PerformClick()
+                End If
+            End Sub)
             Assert.Equal(If(onLogin, {"frmDataConnect", "frmLogin"}, {"frmDataConnect"}), shown)
         Next
     End Sub
