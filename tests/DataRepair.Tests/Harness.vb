@@ -5,7 +5,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs each test's forms on a thread of their own, as the program does, closes the message and
-''' input boxes they open, and makes the rows of the MariaDB test database that .ci/run creates.
+''' input boxes they open, and makes the rows of the MariaDB test database that tests/run.sh creates.
 ''' </summary>
 Friend Module Harness
     Public Const Server As String = "localhost", Database As String = "DataRepairTest"
