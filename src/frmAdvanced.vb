@@ -95,6 +95,13 @@ Public Class frmAdvanced
             If txtSQL.Text.ToUpper.Contains("SELECT") Then
                 ds = New DataSet
                 ds = data.ExecuteDataset(data.GetConnectionString, txtSQL.Text)
+                ' A command such as INSERT ... SELECT has run but brings back no table.
+                If ds.Tables.Count = 0 Then
+                    lblResults.Text = "Command executed successfully"
+                    dg1.DataSource = Nothing
+                    dg1.Refresh()
+                    Return
+                End If
                 lblResults.Text = ds.Tables(0).Rows.Count & " records returned"
                 dg1.DataSource = ds.Tables(0)
                 dg1.Refresh()

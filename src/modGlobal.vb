@@ -45,6 +45,7 @@ Module modGlobal
             Dim regkey As RegistryKey
             regkey = RootKey.OpenSubKey(SubKey, False)
             Dim gbValue As Object = regkey.GetValue(KeyName)
+            regkey.Close()
             Return gbValue
         Catch ex As Exception
             ' A missing subkey fails at regkey and ends here as an empty string, while a missing

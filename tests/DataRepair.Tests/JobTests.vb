@@ -202,6 +202,9 @@ Public Class JobTests
                      f.btnExecute.PerformClick()
                      Assert.Equal("Command executed successfully", f.lblResults.Text)
                      Assert.Null(f.dg1.DataSource)
+                     f.txtSQL.Text = "DELETE FROM Checks WHERE TransID IN (SELECT TransID FROM Transactions)"
+                     f.btnExecute.PerformClick()
+                     Assert.Equal("Command executed successfully", f.lblResults.Text)
                      f.txtSQL.Text = "UPDATE NoSuchTable SET x = 1"
                      f.btnExecute.PerformClick()
                      Assert.StartsWith("Command failed with error: ", f.lblResults.Text)
