@@ -88,12 +88,11 @@ Public Class frmAdvanced
 
     Private Sub btnExecute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExecute.Click
         Dim ds As DataSet
-        Dim strResults As String
+        Dim blnResults As Boolean
 
         Try
             ' Any text containing SELECT in any case takes this path, including INSERT ... SELECT.
             If txtSQL.Text.ToUpper.Contains("SELECT") Then
-                ds = New DataSet
                 ds = data.ExecuteDataset(data.GetConnectionString, txtSQL.Text)
                 ' A command such as INSERT ... SELECT has run but brings back no table.
                 If ds.Tables.Count = 0 Then
@@ -106,8 +105,8 @@ Public Class frmAdvanced
                 dg1.DataSource = ds.Tables(0)
                 dg1.Refresh()
             Else
-                strResults = data.ExecuteNonQuery(data.GetConnectionString, txtSQL.Text)
-                If strResults = True Then
+                blnResults = data.ExecuteNonQuery(data.GetConnectionString, txtSQL.Text)
+                If blnResults Then
                     lblResults.Text = "Command executed successfully"
                     dg1.DataSource = Nothing
                     dg1.Refresh()
