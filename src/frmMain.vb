@@ -63,7 +63,7 @@ Public Class frmMain
         Try
             Me.Cursor = Cursors.AppStarting
 
-            Dim ds As New DataSet
+            Dim ds As DataSet
             Dim dsCustomer As DataSet
             Dim dsCompany As DataSet
             Dim dsBanks As DataSet
@@ -83,11 +83,6 @@ Public Class frmMain
             ds = data.ExecuteDataset(data.GetConnectionString, "SELECT * from Transactions WHERE TransID NOT IN (SELECT TransID FROM Checks)")
 
             For i = 0 To ds.Tables(0).Rows.Count - 1
-                dsCustomer = New DataSet
-                dsCompany = New DataSet
-                dsCustBanks = New DataSet
-                dsBanks = New DataSet
-
                 ' Reset for each row so a failed lookup shows <Unknown> instead of the previous
                 ' row's name.
                 strCustomer = "<Unknown>"
@@ -148,7 +143,7 @@ Public Class frmMain
     Private Sub btnRepair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRepair.Click
         Try
             Me.Cursor = Cursors.AppStarting
-            Dim ds As New DataSet
+            Dim ds As DataSet
             Dim i As Integer
             Dim bHeaders As Boolean = True
 
