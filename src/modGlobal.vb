@@ -44,9 +44,9 @@ Module modGlobal
         Try
             Dim regkey As RegistryKey
             regkey = RootKey.OpenSubKey(SubKey, False)
-            Dim gbValue As Object = regkey.GetValue(KeyName)
+            Dim Value As Object = regkey.GetValue(KeyName)
             regkey.Close()
-            Return gbValue
+            Return Value
         Catch ex As Exception
             ' A missing subkey fails at regkey and ends here as an empty string, while a missing
             ' value name returns Nothing instead.
@@ -60,12 +60,12 @@ Module modGlobal
 
     Public Function GetConfig(ByVal MyKey As String, ByVal DefaultValue As String) As String
         Try
-            Dim q As String = GetRegistryValue(Registry.LocalMachine, "SOFTWARE\\CyviNia\\MelvaLor\\Configuration", MyKey)
+            Dim Value As String = GetRegistryValue(Registry.LocalMachine, "SOFTWARE\\CyviNia\\MelvaLor\\Configuration", MyKey)
             ' In Visual Basic, Nothing also equals "", so both fall back to DefaultValue.
-            If q = "" Then
+            If Value = "" Then
                 Return DefaultValue
             Else
-                Return q
+                Return Value
             End If
         Catch ex As Exception
             Return DefaultValue
